@@ -45,9 +45,9 @@ Class VSCrypt
             For i As Integer = 1 To key.Length
                 For j As Integer = 1 To ret.Length
                     If j Mod 2 = 0 Then
-                        Mid(ret, j, 1) = ChrW(AscW(Mid(ret, j, 1)) + AscW(Mid(key, i, 1)))
+                        Mid(ret, j, 1) = ChrW((AscW(Mid(ret, j, 1)) + AscW(Mid(key, i, 1))) And &HFFFF)
                     Else
-                        Mid(ret, j, 1) = ChrW(AscW(Mid(ret, j, 1)) + AscW(Mid(key, i, 1)))
+                        Mid(ret, j, 1) = ChrW((AscW(Mid(ret, j, 1)) + AscW(Mid(key, i, 1))) And &HFFFF)
                     End If
                 Next
             Next

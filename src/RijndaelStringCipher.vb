@@ -31,6 +31,8 @@ Class RijndaelStringCipher
                 vstrEncryptionKey = vstrEncryptionKey & StrDup(intRemaining, "X")
             End If
             bytKey = System.Text.Encoding.UTF8.GetBytes(vstrEncryptionKey.ToCharArray)
+            'a letter outside ASCII takes more than one byte, so the key is cut to 32 bytes
+            ReDim Preserve bytKey(31)
 
             'Create a new Rijndael Managed encryptor
             objRijndaelManaged = New System.Security.Cryptography.RijndaelManaged
@@ -101,6 +103,8 @@ Class RijndaelStringCipher
 
         'convert passing key to a byte array
         bytDecryptionKey = System.Text.Encoding.UTF8.GetBytes(vstrDecryptionKey.ToCharArray)
+        'a letter outside ASCII takes more than one byte, so the key is cut to 32 bytes
+        ReDim Preserve bytDecryptionKey(31)
 
         'byte array to hold our decrypted data
         ReDim bytTemp(bytDataToBeDecrypted.Length)

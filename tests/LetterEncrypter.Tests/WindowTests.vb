@@ -55,6 +55,7 @@ Public Class WindowTests
 
     <Theory>
     <InlineData("secret", "Dear Anna, see you at noon.")>
+    <InlineData("pässwort", "hallo welt, ein Brief")>
     Public Sub DecryptWithTheSamePasswordGivesTheLetterBack(password As String, letter As String)
         form.txtKey.Text = password
         form.txtText.Text = letter

@@ -18,7 +18,10 @@ Public Class fmain
     Private Sub CopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
         ' Focus is taken first so the selection made after copying is visible.
         txtText.Focus()
-        Clipboard.SetText(txtText.Text)
+        ' The clipboard takes no empty text, so an empty box leaves it as it was.
+        If txtText.Text.Length > 0 Then
+            Clipboard.SetText(txtText.Text)
+        End If
         txtText.SelectAll()
     End Sub
 

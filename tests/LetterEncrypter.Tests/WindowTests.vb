@@ -75,6 +75,8 @@ Public Class WindowTests
 
         form.ClearToolStripMenuItem.PerformClick()
         Assert.Equal("", form.txtText.Text)
+        ' Copying the empty box leaves the clipboard as it was.
+        form.CopyToolStripMenuItem.PerformClick()
 
         form.PasteToolStripMenuItem.PerformClick()
         Assert.Equal("to the clipboard", form.txtText.Text)

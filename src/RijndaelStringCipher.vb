@@ -86,7 +86,13 @@ Class RijndaelStringCipher
         Dim strReturnString As String = String.Empty
 
         'Convert the base-64-encoded encrypted data into a Byte buffer.
-        bytDataToBeDecrypted = System.Convert.FromBase64String(vstrStringToBeDecrypted)
+        'Text that is not base-64 is reported and handed back unchanged.
+        Try
+            bytDataToBeDecrypted = System.Convert.FromBase64String(vstrStringToBeDecrypted)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return vstrStringToBeDecrypted
+        End Try
 
         'The key is brought to a length of 32 characters.
         intLength = Len(vstrDecryptionKey)
@@ -126,6 +132,10 @@ Class RijndaelStringCipher
             objCryptoStream.FlushFinalBlock()
             objMemoryStream.Close()
             objCryptoStream.Close()
+        Catch ex As System.Security.Cryptography.CryptographicException
+            'a wrong password is reported, and the encrypted text is handed back unchanged
+            MsgBox(ex.Message)
+            Return vstrStringToBeDecrypted
         Catch
         End Try
 
@@ -153,12 +163,12 @@ Class RijndaelStringCipher
         strStringWithOutNulls = vstrStringWithNulls
 
 
-        'The InStr function indicates where a null character is in the given string.
+        'The InStr function indicates where a null character is in the return string.
         'When the While loop locates one, the character at that position is removed
         'from the return string.
 
         While intPosition > 0
-            intPosition = InStr(intPosition, vstrStringWithNulls, Chr(0))
+            intPosition = InStr(intPosition, strStringWithOutNulls, Chr(0))
             If intPosition > 0 Then
                 strStringWithOutNulls = Left(strStringWithOutNulls, intPosition - 1) & Right(strStringWithOutNulls, Len(strStringWithOutNulls) - intPosition)
             End If

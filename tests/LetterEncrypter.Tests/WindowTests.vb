@@ -14,8 +14,9 @@ Public Class WindowTests
         form.Dispose()
     End Sub
 
-    ' Clicks the accept button of the modal file dialog that the next menu click opens.
-    Private Sub AcceptNextDialog()
+    ' Clicks the accept button of the modal file dialog or message box that the next menu click
+    ' opens; the timer stops once it has.
+    Private Function AcceptNextDialog() As Timer
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,
             Sub()
@@ -28,7 +29,8 @@ Public Class WindowTests
                 Next
             End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
 
     <Fact>
     Public Sub WindowOpensWithIconAndColouredBoxes()
@@ -64,6 +66,18 @@ Public Class WindowTests
         Convert.FromBase64String(form.txtText.Text)
         form.DecryptToolStripMenuItem.PerformClick()
         Assert.Equal(letter, form.txtText.Text)
+    End Sub
+
+    <Theory>
+    <InlineData("wrong", "qO/HZMcr7W7SQhDCrRm+xg==")>
+    <InlineData("secret", "Enter Text Here")>
+    Public Sub DecryptThatFailsSaysSoAndKeepsTheText(password As String, text As String)
+        form.txtKey.Text = password
+        form.txtText.Text = text
+        Dim messageBox = AcceptNextDialog()
+        form.DecryptToolStripMenuItem.PerformClick()
+        Assert.False(messageBox.Enabled, "a message box told of the failure")
+        Assert.Equal(text, form.txtText.Text)
     End Sub
 
     <Fact>

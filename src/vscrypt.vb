@@ -139,7 +139,7 @@ Class VSCrypt
             Dim cc As Integer
             cc = Trim(result1).Length
 
-            dec_mat = Trim(result1)
+            dec_mat = RTrim(result1)
 
         Else
             dec_mat = "EROOR"

@@ -62,87 +62,79 @@ Class VSCrypt
 
     End Function
 
-    Public Function set_str_arr(ByVal s As String, ByVal k As Integer) As String
+    Public Function PadToMatrix(ByVal s As String, ByVal width As Integer) As String
         Dim height As Integer
         Dim l = s.Length
-        If l Mod k = 0 Then
-            height = l / k
+        If l Mod width = 0 Then
+            height = l / width
         Else
-            height = l \ k + 1
-            Dim v = k * height
+            height = l \ width + 1
+            Dim v = width * height
             For i = 0 To (v - l - 1)
                 s = s & " "
             Next
         End If
-        set_str_arr = s
+        PadToMatrix = s
     End Function
 
-    Public Function MatrixEncrypt(ByVal s As String, ByVal k As Integer) As String
-        s = set_str_arr(s, k)
+    Public Function MatrixEncrypt(ByVal s As String, ByVal width As Integer) As String
+        s = PadToMatrix(s, width)
         Dim height As Integer
         Dim l = s.Length
-        If l Mod k = 0 Then
-            height = l / k
+        If l Mod width = 0 Then
+            height = l / width
         Else
-            height = l \ k + 1
+            height = l \ width + 1
         End If
 
-        Dim extr(,) As String
-        ReDim extr(height, k)
+        Dim matrix(,) As String
+        ReDim matrix(height, width)
         For i = 0 To height - 1
-            For j = 0 To k - 1
-                extr(i, j) = Mid(s, i * k + j + 1, 1)
+            For j = 0 To width - 1
+                matrix(i, j) = Mid(s, i * width + j + 1, 1)
             Next j
         Next i
 
         Dim result As String = ""
-        For j = 0 To k - 1
+        For j = 0 To width - 1
             For i = 0 To height - 1
-                result += extr(i, j)
+                result += matrix(i, j)
             Next i
         Next j
         result = OffsetEncrypt(result)
         Return result
     End Function
 
-    Public Function dec_mat(ByVal s As String, ByVal k As Integer)
+    Public Function MatrixDecrypt(ByVal s As String, ByVal width As Integer) As String
         s = OffsetDecrypt(s)
         Dim height As Integer
         Dim l = s.Length
-        If l Mod k = 0 Then
-            height = l / k
+        If l Mod width = 0 Then
+            height = l / width
         Else
-            height = l \ k + 1
+            height = l \ width + 1
         End If
 
-        If l Mod k = 0 Then
-            Dim height1 As Integer
-            height1 = l / k
-
-            Dim extr(,) As String
-            ReDim extr(height1, k)
-            For j = 0 To k - 1
-                For i = 0 To height1 - 1
-                    extr(i, j) = Mid(s, height1 * j + i + 1, 1)
+        If l Mod width = 0 Then
+            Dim matrix(,) As String
+            ReDim matrix(height, width)
+            For j = 0 To width - 1
+                For i = 0 To height - 1
+                    matrix(i, j) = Mid(s, height * j + i + 1, 1)
                 Next i
             Next j
 
-            Dim result1 As String = ""
-            For i = 0 To height1 - 1
-                For j = 0 To k - 1
-                    result1 += extr(i, j)
+            Dim result As String = ""
+            For i = 0 To height - 1
+                For j = 0 To width - 1
+                    result += matrix(i, j)
                 Next j
             Next i
 
-            Dim bb As Integer
-            bb = result1.Length
-            Dim cc As Integer
-            cc = Trim(result1).Length
-
-            dec_mat = RTrim(result1)
+            MatrixDecrypt = RTrim(result)
 
         Else
-            dec_mat = "EROOR"
+            MatrixDecrypt = "EROOR"
         End If
     End Function
 

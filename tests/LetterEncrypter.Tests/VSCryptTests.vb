@@ -18,8 +18,8 @@ Public Class VSCryptTests
     <Fact>
     Public Sub MatrixDecryptUndoesMatrixEncrypt()
         ' 12 letters fill a 3 wide matrix; 14 must be padded to 16 for a 4 wide one.
-        Assert.Equal("Hello, World", crypt.dec_mat(crypt.MatrixEncrypt("Hello, World", 3), 3))
-        Assert.Equal("attack at dawn", crypt.dec_mat(crypt.MatrixEncrypt("attack at dawn", 4), 4))
-        Assert.Equal("EROOR", crypt.dec_mat("abcde", 2))
+        Assert.Equal("Hello, World", crypt.MatrixDecrypt(crypt.MatrixEncrypt("Hello, World", 3), 3))
+        Assert.Equal("attack at dawn", crypt.MatrixDecrypt(crypt.MatrixEncrypt("attack at dawn", 4), 4))
+        Assert.Equal("EROOR", crypt.MatrixDecrypt("abcde", 2))
     End Sub
 End Class

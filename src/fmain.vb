@@ -1,17 +1,17 @@
 Public Class fmain
-    Dim k As New RijndaelStringCipher
+    Dim cipher As New RijndaelStringCipher
 
     Private Sub EncryptToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EncryptToolStripMenuItem.Click
         ' An empty password or empty text leaves the box untouched.
         If txtKey.Text.Length > 0 And txtText.Text.Length > 0 Then
-            txtText.Text = k.EncryptString128Bit(txtText.Text, txtKey.Text)
+            txtText.Text = cipher.EncryptString128Bit(txtText.Text, txtKey.Text)
         End If
     End Sub
 
     Private Sub DecryptToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DecryptToolStripMenuItem.Click
         ' An empty password or empty text leaves the box untouched.
         If txtKey.Text.Length > 0 And txtText.Text.Length > 0 Then
-            txtText.Text = k.DecryptString128Bit(txtText.Text, txtKey.Text)
+            txtText.Text = cipher.DecryptString128Bit(txtText.Text, txtKey.Text)
         End If
     End Sub
 
@@ -29,12 +29,12 @@ Public Class fmain
         Try
             ' A cancelled dialog writes nothing.
             If savfile.ShowDialog() = DialogResult.OK AndAlso savfile.FileName <> "" Then
-                Dim LoadedFile As IO.StreamWriter
+                Dim SavedFile As IO.StreamWriter
                 ' Passing False for append overwrites any existing file. UTF-16 is used so the
                 ' import below reads the text back unchanged.
-                LoadedFile = My.Computer.FileSystem.OpenTextFileWriter(savfile.FileName, False, System.Text.Encoding.Unicode)
-                LoadedFile.Write(txtText.Text)
-                LoadedFile.Close()
+                SavedFile = My.Computer.FileSystem.OpenTextFileWriter(savfile.FileName, False, System.Text.Encoding.Unicode)
+                SavedFile.Write(txtText.Text)
+                SavedFile.Close()
             End If
         Catch
             MsgBox("An error occured while reading the file.")
